@@ -32,7 +32,7 @@ Namespace SETS
             ' tb1 is hidden in the designer, so this size readout appears only if that setting is
             ' changed.
             tb1.Text = Me.Width & "  " & Me.Height
-            PictureBox1.Image = Image.FromFile(CurrentDirectory & "\saw_interface.jpg")
+            PictureBox1.Image = Image.FromFile(Replace(CurrentDirectory & "\saw_interface.jpg", "\", IO.Path.DirectorySeparatorChar))
 
             ' center pix
             Dim c(3) As Control
@@ -74,7 +74,7 @@ Namespace SETS
             Close_All_Mdi_Children(Me)
             InitializeVariables()
 
-            Dim vdd As String = "C:\Program Files\VariDesign Deluxe\Varidesign_deluxe.exe"
+            Dim vdd As String = IO.Path.GetFullPath(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles), "VariDesign Deluxe", "Varidesign_deluxe.exe"))
             If Not System.IO.File.Exists(vdd) Then
                 Dim message As String = "The VariDesign Deluxe software has not been installed on your computer." & vbCrLf
                 message &= "This software must be installed to perform the requested operation. " & vbCrLf

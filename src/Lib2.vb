@@ -268,14 +268,14 @@ Module Lib2
 
     End Function
     ''' <summary>
-    ''' Keeps the text after the last backslash, so a path ending in "\" gives "". Forward slashes
-    ''' are not treated as separators.
+    ''' Keeps the text after the last backslash, so a path ending in "\" gives "". The system's own
+    ''' separator counts as a backslash, so "/" splits the paths that dialogs return under Mono.
     ''' </summary>
     Public Function FilenameWithoutPath(ByVal FilenameWithPath As String) As String
         Dim strTemp As String
         Dim strResult As String
 
-        strTemp = FilenameWithPath
+        strTemp = Replace(FilenameWithPath, IO.Path.DirectorySeparatorChar, "\")
         While InStr(strTemp, "\") > 0
             strTemp = Mid(strTemp, InStr(strTemp, "\") + 1, Len(strTemp))
         End While

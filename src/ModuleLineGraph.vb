@@ -193,7 +193,7 @@ Module ModuleLineGraph
         'curve to be drawn
         Dim mypoints() As PointF = Points_Array
         ' The tension of 0.05 keeps the spline close to straight segments between the points.
-        e.Graphics.DrawCurve(New Pen(CurveColor, CurvePenWidth), mypoints, 0, (num_points - 2), 0.05)
+        e.Graphics.DrawCurve(New Pen(CurveColor, CurvePenWidth), mypoints, 0, (num_points - 1), 0.05)
 
     End Sub
     ''' <summary>
@@ -266,7 +266,7 @@ Module ModuleLineGraph
         'sets the properties of the lable so that it backcolor and forecolor
         'can be dynamically changed according to the users input
         frm.lblXY_values.Left = x1
-        frm.lblXY_values.Top = frm.Height - frm.lblXY_values.Height - 8
+        frm.lblXY_values.Top = frm.ClientSize.Height - frm.lblXY_values.Height - 8
         frm.lblXY_values.BackColor = g.BackColor
         frm.lblXY_values.ForeColor = DetermineForeColor(g.BackColor, RGB(0, 0, 0), RGB(100, 100, 100))
     End Sub
@@ -421,10 +421,10 @@ Module ModuleLineGraph
     Public Sub DisplayCoordinates(ByVal frm As FormLineGraph)
         'Displays current values of the X, Y coordinates of the mouse's current location
         Dim xx_user As Integer, yy_user As Integer
-        ' Makes the mouse position relative to the form's Left and Top so it can be compared with
-        ' the axis pixel bounds.
-        xx_user = Control.MousePosition.X - frm.Left
-        yy_user = Control.MousePosition.Y - frm.Top
+        ' Makes the mouse position relative to the form's client area, where the axes are drawn, so
+        ' it can be compared with the axis pixel bounds.
+        xx_user = frm.PointToClient(Control.MousePosition).X
+        yy_user = frm.PointToClient(Control.MousePosition).Y
         'Verify current mouse location is within the Chart Area
         If (xx_user >= x1) And (xx_user <= x2) And (yy_user >= y2) And (yy_user <= y1) Then
             frm.lblXY_values.Text = "(x, y) = (" & num2str(screen2worldX(xx_user), 2, 0, ChrW(0)) & ", " & num2str(screen2worldY(yy_user), 2, 0, ChrW(0)) & ")"
