@@ -118,7 +118,7 @@ Module modStartUp
 
         CurrentInputFile = ""
 
-        LibPrint.SetDefaultPageSettings()
+        If LibPrint.CurrentPageSettings Is Nothing Then LibPrint.SetDefaultPageSettings()
 
         NumObs = 0
         ' Clears indices 1..MaxNumObs, matching how observations are stored.

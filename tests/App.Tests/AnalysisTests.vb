@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 Public Class AnalysisTests
     <Fact>
     Public Sub BandSawBySurfaceSpeedShowsResultsAndGraph()
@@ -19,10 +17,7 @@ Public Class AnalysisTests
             Assert.Contains(" Maximum depth of cut (in): ....... 24.6", text)
             Assert.Contains("ft/min feed speed: ............ 71.6", text)
             Assert.Contains("    Minimum tooth bite (in): ......... 0.033", text)
-
-            Dim graph As New Bitmap(frmLineGraph.Width, frmLineGraph.Height)
-            frmLineGraph.DrawToBitmap(graph, New Rectangle(0, 0, graph.Width, graph.Height))
-            Assert.True(Enumerable.Range(0, graph.Width).Any(Function(x) Enumerable.Range(0, graph.Height).Any(Function(y) graph.GetPixel(x, y).ToArgb() = Color.Blue.ToArgb())))
+            Assert.True(GraphShows(Drawing.Color.Blue))
         Finally
             StopSets()
         End Try
@@ -85,7 +80,7 @@ Public Class AnalysisTests
             Calculate()
             Dim labels = frmLineGraph.Controls.OfType(Of Label)()
             Dim ten As Label = labels.First(Function(l) l.Text = "10"), fiveHundred As Label = labels.First(Function(l) l.Text = "500")
-            Cursor.Position = frmLineGraph.PointToScreen(New Point(ten.Left + ten.Width \ 2, fiveHundred.Top + fiveHundred.Height \ 2))
+            Cursor.Position = frmLineGraph.PointToScreen(New Drawing.Point(ten.Left + ten.Width \ 2, fiveHundred.Top + fiveHundred.Height \ 2))
             DisplayCoordinates(frmLineGraph)
             Dim xy As String() = frmLineGraph.lblXY_values.Text.Replace("(x, y) = (", "").TrimEnd(")"c).Split(","c)
             Assert.InRange(CDbl(xy(0)), 9.8, 10.2)

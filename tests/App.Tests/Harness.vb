@@ -19,6 +19,7 @@ Friend Module Harness
         sgArray.Clear()
         Messages.Clear()
         frmMain = New Form1
+        LibPrint.CurrentPageSettings = Nothing
         InitializeVariables()
         stage1()
         ReadWoodSpeciesFile()
@@ -59,6 +60,13 @@ Friend Module Harness
         frmData.btnCalculate.PerformClick()
         Application.DoEvents()
     End Sub
+
+    ''' <summary>Whether the graph window, as it paints itself, has a pixel of the colour.</summary>
+    Public Function GraphShows(color As Drawing.Color) As Boolean
+        Dim graph As New Drawing.Bitmap(frmLineGraph.Width, frmLineGraph.Height)
+        frmLineGraph.DrawToBitmap(graph, New Drawing.Rectangle(0, 0, graph.Width, graph.Height))
+        Return Enumerable.Range(0, graph.Width).Any(Function(x) Enumerable.Range(0, graph.Height).Any(Function(y) graph.GetPixel(x, y).ToArgb() = color.ToArgb()))
+    End Function
 
     Public Sub StopSets()
         Timers.ForEach(Sub(t) t.Dispose())

@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 Public Class ObservationsTests
     ''' <summary>Opens the observations window and fills its rows: length, depth and seconds for each.</summary>
     Private Function OpenObservations(ParamArray rows()() As String) As DataTable
@@ -30,10 +28,7 @@ Public Class ObservationsTests
             Assert.Contains("Feed Speed and Depth of Cut Observations", text)
             Assert.Contains("   1            16.000        10.000      8.000      120.000", text)
             Assert.Contains("   2            20.000        18.000      5.000      240.000", text)
-
-            Dim graph As New Bitmap(frmLineGraph.Width, frmLineGraph.Height)
-            frmLineGraph.DrawToBitmap(graph, New Rectangle(0, 0, graph.Width, graph.Height))
-            Assert.True(Enumerable.Range(0, graph.Width).Any(Function(x) Enumerable.Range(0, graph.Height).Any(Function(y) graph.GetPixel(x, y).ToArgb() = Color.DarkBlue.ToArgb())))
+            Assert.True(GraphShows(Drawing.Color.DarkBlue))
         Finally
             StopSets()
         End Try

@@ -66,8 +66,13 @@ Public Class PrintTests
             Dim info As String = PrintedText(Sub() PrintReport("SETS", New ArrayList From {"landscape page"}, False), "pdfinfo {0}")
             Dim size As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(info, "Page size: +([\d.]+) x ([\d.]+)")
             Assert.True(CDbl(size.Groups(1).Value) > CDbl(size.Groups(2).Value), info)
+
+            Answer("No")
+            frmMain.menuExit.PerformClick()
+            Assert.Contains("landscape" & vbCrLf & "True", IO.File.ReadAllText(IO.Path.Combine(Folder, "Options.txt")))
         Finally
             StopSets()
+            IO.File.Delete(IO.Path.Combine(Folder, "Options.txt"))
         End Try
     End Sub
 
