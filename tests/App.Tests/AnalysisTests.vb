@@ -18,6 +18,9 @@ Public Class AnalysisTests
             Assert.Contains("ft/min feed speed: ............ 71.6", text)
             Assert.Contains("    Minimum tooth bite (in): ......... 0.033", text)
             Assert.True(GraphShows(Drawing.Color.Blue))
+            ' The curve, in the colour scheme's brown, runs to the last depth, 30 in.
+            Dim thirty As Label = frmLineGraph.Controls.OfType(Of Label)().First(Function(l) l.Text = "30")
+            Assert.True(GraphShows(Drawing.ColorTranslator.FromOle(RGB(103, 89, 73)), thirty.Left + thirty.Width \ 2 - 3))
         Finally
             StopSets()
         End Try

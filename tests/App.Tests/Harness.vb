@@ -61,11 +61,11 @@ Friend Module Harness
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Whether the graph window, as it paints itself, has a pixel of the colour.</summary>
-    Public Function GraphShows(color As Drawing.Color) As Boolean
+    ''' <summary>Whether the graph window, as it paints itself, has a pixel of the colour (in the one column, where one is given).</summary>
+    Public Function GraphShows(color As Drawing.Color, Optional column As Integer = -1) As Boolean
         Dim graph As New Drawing.Bitmap(frmLineGraph.Width, frmLineGraph.Height)
         frmLineGraph.DrawToBitmap(graph, New Drawing.Rectangle(0, 0, graph.Width, graph.Height))
-        Return Enumerable.Range(0, graph.Width).Any(Function(x) Enumerable.Range(0, graph.Height).Any(Function(y) graph.GetPixel(x, y).ToArgb() = color.ToArgb()))
+        Return If(column < 0, Enumerable.Range(0, graph.Width), {column}).Any(Function(x) Enumerable.Range(0, graph.Height).Any(Function(y) graph.GetPixel(x, y).ToArgb() = color.ToArgb()))
     End Function
 
     Public Sub StopSets()
