@@ -175,12 +175,21 @@ L0:
         on1 = e.MarginBounds.Left
         on2 = on1 + 100
 
+        ' Mono's printer surface turns lines from hundredths of an inch into points but takes text
+        ' positions as points and sizes fonts at 96 dpi. Drawing in points scaled by 0.72 puts text
+        ' and lines through one conversion, and line heights are taken at 100 dpi.
+        Dim MonoPrint As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing AndAlso sender IsNot Nothing AndAlso Not sender.PrintController.IsPreview
+        If MonoPrint Then
+            Graphics.PageUnit = GraphicsUnit.Point
+            Graphics.ScaleTransform(0.72, 0.72)
+        End If
+
         'Unfortunately, I was not able to determine how Pen Width works..
 
         If Not HeaderPrinted Then
 
             Font = New Font("Tahoma", 14, FontStyle.Bold)
-            myFontHeight = Font.GetHeight(Graphics)
+            myFontHeight = If(MonoPrint, Font.GetHeight(100), Font.GetHeight(Graphics))
             Graphics.DrawString(strHeader, Font, Brushes.Black, on1, YPos)
             YPos = YPos + myFontHeight
             ' The pen keeps width 2 after the header, so "cmd draw line" entries on this page are
@@ -193,7 +202,7 @@ L0:
 
         'this starts a for next loop  looping through the AL1 arraylist, which fills the form..
         RecordFont = New Font("Courier New", 10, FontStyle.Regular)
-        myFontHeight = RecordFont.GetHeight(Graphics)
+        myFontHeight = If(MonoPrint, RecordFont.GetHeight(100), RecordFont.GetHeight(Graphics))
         For i = 0 To AL1.Count - 1
 
 

@@ -136,25 +136,12 @@ Module ModuleLineGraph
             myColor1 As System.Drawing.Color, myRect As Rectangle, _
             myColor2 As System.Drawing.Color
 
-        ' Observations are clamped to the axis maxima. The clamped values are written back into FS
-        ' and DOC themselves.
-        For i = 1 To NumObs
-            'Checks if any data values are greater then the Y axis limit
-            If FS(i) > y_max Then
-                FS(i) = y_max
-            End If
-            'Checks if any data values are grater then the X axis limit
-            If DOC(i) > x_max Then
-                DOC(i) = x_max
-            End If
-        Next i
-
-        'plots observations
+        'plots observations, each clamped to the axis maxima; DOC and FS keep their values
         For i = 1 To NumObs
             ' Observations are indexed from 1 to NumObs, and x and y hold indices 0 to 15, so
             ' NumObs must not exceed 15.
-            x(i) = world2screenX(DOC(i))
-            y(i) = world2screenY(FS(i))
+            x(i) = world2screenX(Math.Min(DOC(i), x_max))
+            y(i) = world2screenY(Math.Min(FS(i), y_max))
         Next i
 
         'Draws the observations

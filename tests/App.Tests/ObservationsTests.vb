@@ -35,6 +35,25 @@ Public Class ObservationsTests
     End Sub
 
     <Fact>
+    Public Sub GraphLeavesObservationsBeyondItsAxesAsEntered()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".txt")
+        StartSets()
+        Try
+            NewAnalysis(frmMain.menuModifyBandSaw, Band)
+            OpenObservations({"50", "40", "2"})
+            frmObservations.btnOk.PerformClick()
+            Calculate()
+            Assert.True(GraphShows(Drawing.Color.DarkBlue))
+            Answer(path)
+            frmMain.menuSaveResults.PerformClick()
+            Assert.Contains("   1            50.000        40.000      2.000     1500.000", IO.File.ReadAllText(path))
+        Finally
+            StopSets()
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OkDropsIncompleteRowsAndPacksTheRest()
         StartSets()
         Try

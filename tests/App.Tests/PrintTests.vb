@@ -4,8 +4,8 @@ Imports System.Drawing.Printing
 Public Class PrintTests
     Private ReadOnly PdfFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
 
-    ''' <summary>Runs the print, waits for the PDF printer to write a new file, and returns what the tool (pdftotext by default) reads from it.</summary>
-    Private Function PrintedText(print As Action, Optional tool As String = "pdftotext -layout {0} -") As String
+    ''' <summary>Runs the print, waits for the PDF printer to write a new file, and returns what the tools (pdftotext -layout by default) read from it.</summary>
+    Private Function PrintedText(print As Action, ParamArray tools() As String) As String
         Dim before As String() = If(IO.Directory.Exists(PdfFolder), IO.Directory.GetFiles(PdfFolder), {})
         print()
         For i As Integer = 1 To 300
@@ -13,9 +13,12 @@ Public Class PrintTests
             Dim pdf As String = If(IO.Directory.Exists(PdfFolder), IO.Directory.GetFiles(PdfFolder, "*.pdf").Except(before).FirstOrDefault(), Nothing)
             If pdf IsNot Nothing AndAlso New IO.FileInfo(pdf).Length > 0 Then
                 Threading.Thread.Sleep(500)
-                Dim reader As Process = Process.Start(New ProcessStartInfo(tool.Split(" "c)(0), String.Format(tool.Substring(tool.IndexOf(" "c) + 1), """" & pdf & """")) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                Dim text As String = reader.StandardOutput.ReadToEnd()
-                reader.WaitForExit()
+                Dim text As String = ""
+                For Each tool As String In If(tools.Length = 0, {"pdftotext -layout {0} -"}, tools)
+                    Dim reader As Process = Process.Start(New ProcessStartInfo(tool.Split(" "c)(0), String.Format(tool.Substring(tool.IndexOf(" "c) + 1), """" & pdf & """")) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    text &= reader.StandardOutput.ReadToEnd()
+                    reader.WaitForExit()
+                Next
                 Return text
             End If
         Next
@@ -31,12 +34,17 @@ Public Class PrintTests
             Dim text As String = PrintedText(Sub()
                                                  Answer(New Action(Of Object)(Sub(dialog) Field(dialog, "accept_button").PerformClick()))
                                                  frmMain.menuPrint.PerformClick()
-                                             End Sub)
+                                             End Sub, "pdftotext -layout {0} -", "pdftotext -bbox {0} -")
             Assert.Contains("Saw Engineering and Troubleshooting Software", text)
             Assert.Matches("Lumber species: \.+ Oak, white +\(sp\. gr\. = 0\.60\)", text)
             Assert.Contains("Maximum depth of cut (in): ........ 24.6", text)
             Assert.Matches("12\.1 +371\.429 +0\.065", text)
             Assert.Matches("11\.0 +412\.903 +0\.072 +overbite", text)
+            ' The whole report is on the page, and its text starts at the left margin (0.75 in) where the rules start.
+            Assert.Contains(Format(Now, "Short Date"), text)
+            Assert.Matches("30\.0 +\d+\.\d{3} +0\.\d{3}", text)
+            Assert.Contains("*Ideally, minimum tooth bite is 10% greater than side clearance.", text)
+            Assert.InRange(System.Text.RegularExpressions.Regex.Matches(text, "xMin=""([\d.]+)""").Cast(Of System.Text.RegularExpressions.Match)().Min(Function(m) CDbl(m.Groups(1).Value)), 53.5, 54.5)
         Finally
             StopSets()
         End Try
