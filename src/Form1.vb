@@ -37,7 +37,7 @@ Namespace SETS
             ' center pix
             Dim c(3) As Control
             c(1) = PictureBox1
-            CenterControls_Left(c, Me.Left, Me.Left + Me.Width - 1, 0, 1)
+            CenterControls_Left(c, 0, Me.Width - 1, 0, 1)
             ' Vertical bounds run from 0 to 94% of the form height, e.g. 0 to 940 for a 1000-pixel
             ' form.
             CenterControls_Top(c, 0, 0.94 * Me.Height, 0, 1)
@@ -430,7 +430,8 @@ L0:
         ''' <summary>
         ''' Checks for unsaved edits. With no file yet, any entered value counts as a change. With a
         ''' file, the current inputs are written to a scratch file in CurrentDirectory and compared
-        ''' with the saved file, and the scratch file is deleted afterwards.
+        ''' with the saved file, and the scratch file is deleted afterwards. A check that fails, such
+        ''' as on a saved file that is gone, counts as a change.
         ''' </summary>
         Private Function data_has_changed() As Boolean
             If CurrentInputFile = "" Then
@@ -441,6 +442,7 @@ L0:
                 Dim strTest As String
                 strTest = CurrentDirectory & "TSF-89w36g54###.txt"
 
+                On Error GoTo L0
                 ' Write2File_Input must write the same bytes for the same data, or every check
                 ' after a save reports a change and prompts again.
                 Write2File_Input(strTest)
@@ -454,6 +456,9 @@ L0:
 
                 Kill(strTest)
             End If
+            Exit Function
+L0:
+            Return True
         End Function
 
         Private Function data_has_been_entered() As Boolean
@@ -511,16 +516,19 @@ L0:
 
 
                     ' save_prompt passes back Cancel from the Save As dialog too, so closing that
-                    ' dialog also stops the action.
+                    ' dialog also stops the action. A save that fails stops it as well.
+                    flag = False
                     If save_prompt() = DialogResult.Cancel Then
                         flag = False
                         Exit Function
                     End If
+                    flag = True
                 End If
             End If
             ' thread may have become inaccessible
 L0:
-            ' A runtime error above jumps here with flag still True, so the action goes ahead.
+            ' A runtime error above jumps here with flag True, so the action goes ahead, unless
+            ' it came from the save.
             Return flag
 
         End Function

@@ -107,7 +107,7 @@ Namespace SETS
 			'
 			'btnCalculate
 			'
-			Me.btnCalculate.Location = New System.Drawing.Point(192, 272)
+			Me.btnCalculate.Location = New System.Drawing.Point(192, 392)
 			Me.btnCalculate.Name = "btnCalculate"
 			Me.btnCalculate.TabIndex = 7
 			Me.btnCalculate.Text = "Calculate"
@@ -166,7 +166,7 @@ Namespace SETS
 			Me.GroupBox1.Controls.Add(Me.lblGulletArea)
 			Me.GroupBox1.Location = New System.Drawing.Point(16, 16)
 			Me.GroupBox1.Name = "GroupBox1"
-			Me.GroupBox1.Size = New System.Drawing.Size(248, 240)
+			Me.GroupBox1.Size = New System.Drawing.Size(248, 360)
 			Me.GroupBox1.TabIndex = 4
 			Me.GroupBox1.TabStop = False
 			Me.GroupBox1.Text = "Saw Data"
@@ -325,7 +325,7 @@ Namespace SETS
 			'Form2
 			'
 			Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-			Me.ClientSize = New System.Drawing.Size(456, 310)
+			Me.ClientSize = New System.Drawing.Size(456, 430)
 			Me.Controls.Add(Me.GroupBox2)
 			Me.Controls.Add(Me.btnCalculate)
 			Me.Controls.Add(Me.GroupBox3)

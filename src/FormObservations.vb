@@ -49,19 +49,19 @@ Public Class FormObservations
             If WP_length(i) = 0 Then
                 MyItemList.Add("")
             Else
-                MyItemList.Add((WP_length(i)).ToString)
+                MyItemList.Add((WP_length(i)).ToString(Globalization.CultureInfo.InvariantCulture))
             End If
 
             If DOC(i) = 0 Then
                 MyItemList.Add("")
             Else
-                MyItemList.Add((DOC(i)).ToString)
+                MyItemList.Add((DOC(i)).ToString(Globalization.CultureInfo.InvariantCulture))
             End If
 
             If seconds(i) = 0 Then
                 MyItemList.Add("")
             Else
-                MyItemList.Add((seconds(i)).ToString)
+                MyItemList.Add((seconds(i)).ToString(Globalization.CultureInfo.InvariantCulture))
             End If
 
         Next
@@ -183,17 +183,16 @@ ByVal ColumnName() As String, ByVal ColumnType() As String, ByVal myItemList As 
         Next
         ' This reads MaxNumObs rows, so the table must hold at least that many rows.
         For i = 0 To MaxNumObs - 1
-            ' A row is kept only when all three cells are filled. Kept rows are packed from index
-            ' 1 in order, so blank rows in between leave no gaps.
-            If ((DT.Rows(i)(1) <> "") And (DT.Rows(i)(2) <> "") And (DT.Rows(i)(3) <> "")) Then
+            ' A row is kept only when all three cells are filled and the length is not 0. Kept rows
+            ' are packed from index 1 in order, so blank rows in between leave no gaps.
+            If ((DT.Rows(i)(1) <> "") And (DT.Rows(i)(2) <> "") And (DT.Rows(i)(3) <> "") And (Val(DT.Rows(i)(1)) <> 0)) Then
                 WP_length(iOb) = Val(DT.Rows(i)(1))
                 DOC(iOb) = Val(DT.Rows(i)(2))
                 seconds(iOb) = Val(DT.Rows(i)(3))
                 iOb = iOb + 1
             End If
         Next
-        ' NumObs counts only nonzero lengths, so a row typed with length 0 is stored but not
-        ' counted.
+        ' NumObs counts the nonzero lengths, which are the kept rows.
         For i = 1 To MaxNumObs
             If WP_length(i) <> 0 Then
                 NumObs = NumObs + 1

@@ -70,7 +70,7 @@ Public Class FormSawData
             Call Populate_SawThickness()
 
             'set default saw thickness to gauge 07
-            txtThickness.Text = SawThickness(scrollGauge.Value - 7)
+            txtThickness.Text = Convert.ToString(SawThickness(scrollGauge.Value - 7), Globalization.CultureInfo.InvariantCulture)
         End If
         flag = 1
 
@@ -573,7 +573,7 @@ Public Class FormSawData
 
     Private Sub scrollGauge_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles scrollGauge.ValueChanged
         ' Gauge 15 reads index 8, which is 0.072 in.
-        If flag = 1 Then txtThickness.Text = SawThickness(scrollGauge.Value - 7)
+        If flag = 1 Then txtThickness.Text = Convert.ToString(SawThickness(scrollGauge.Value - 7), Globalization.CultureInfo.InvariantCulture)
     End Sub
 
 #End Region

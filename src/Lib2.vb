@@ -387,10 +387,10 @@ Module Lib2
         Dim lenResult As Integer
         Dim str_right As String
 
-        ' The digits come from the text of x.ToString, located by ".", not from arithmetic. Only
+        ' The digits come from x's invariant text, located by ".", not from arithmetic. Only
         ' the first dropped digit decides rounding, and a 5 rounds up.
         If post_num > 0 Then
-            str_num = x.ToString
+            str_num = x.ToString(Globalization.CultureInfo.InvariantCulture)
             inst_res = InStr(str_num, ".")
             If inst_res = 0 Then 'a decimal was NOT found
                 ' No fraction in the text, so the result is padded with zeros: num2str(7, 2) gives
@@ -558,6 +558,7 @@ Module Lib2
         width_ = x2 - x1 + 1
         height_ = y2 - y1 + 1
         g.FillRectangle(myBrush, x1, y1, width_, height_)
+        myBrush.Dispose()
     End Sub
 
 End Module

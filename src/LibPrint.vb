@@ -26,6 +26,8 @@ Module LibPrint 'modlib_print
     Dim myConnection, strSQL, strHeader As String
     Dim cn As OleDbConnection
     Dim HeaderPrinted As Boolean
+    ' The number of report lines drawn on the pages before the current one.
+    Dim LinesPrinted As Integer
     Dim AL1 As New ArrayList
     Dim rdrReportInfo As OleDbDataReader
 
@@ -108,6 +110,7 @@ L0:
         PrintPreviewDialog.WindowState = FormWindowState.Maximized
 
         PrintPreviewDialog.ShowDialog()
+        PrintPreviewDialog.Dispose()
 
     End Sub
     Public Sub PrintReport(ByVal strHeaderTemp As String, ByVal AL2 As ArrayList, ByRef ShowPrintDialog As Boolean)
@@ -135,6 +138,7 @@ L0:
         strHeader = strHeaderTemp
 
         HeaderPrinted = False
+        LinesPrinted = 0
 
         Report.DefaultPageSettings = CurrentPageSettings
 
@@ -145,7 +149,8 @@ L0:
 
     End Sub
     ''' <summary>
-    ''' e.HasMorePages is never set, so every report is one page and all of AL1 is drawn on it.
+    ''' A line of AL1 that would cross the bottom margin starts the next page, and e.HasMorePages
+    ''' asks for it; each page holds at least one line.
     ''' Positions are in the default printer page unit of hundredths of an inch.
     ''' </summary>
     Public Sub PrintReportPage(ByVal sender As Object, _
@@ -203,9 +208,14 @@ L0:
         'this starts a for next loop  looping through the AL1 arraylist, which fills the form..
         RecordFont = New Font("Courier New", 10, FontStyle.Regular)
         myFontHeight = If(MonoPrint, RecordFont.GetHeight(100), RecordFont.GetHeight(Graphics))
-        For i = 0 To AL1.Count - 1
+        For i = LinesPrinted To AL1.Count - 1
 
 
+            If YPos + myFontHeight > e.MarginBounds.Bottom And i > LinesPrinted Then
+                LinesPrinted = i
+                e.HasMorePages = True
+                Exit For
+            End If
             Line = AL1.Item(i).ToString
             ' These hold InStr positions as text, and Option Strict Off converts them back for the
             ' tests and arithmetic below.
@@ -237,6 +247,9 @@ L0:
             YPos = YPos + myFontHeight 'add line to ypos
 
         Next
+        LinePen.Dispose()
+        RecordFont.Dispose()
+        If Font IsNot Nothing Then Font.Dispose()
     End Sub
     'Uses database technology and the on record is a boolen field - an "x" is printed within parenthesis to indicate that it is true
     Public Sub PrintReportPage_Original(ByVal sender As Object, _
@@ -355,6 +368,7 @@ L0:
        ByVal e As System.Drawing.Printing.PrintEventArgs)
 
         HeaderPrinted = False
+        LinesPrinted = 0
 
     End Sub
 

@@ -221,10 +221,13 @@ Module ModuleLineGraph
         e.Graphics.DrawLine(myPen, world2screenX(0), world2screenY(OD.f_min), world2screenX(OD.d_max), world2screenY(OD.f_min))
 
         'Draws the min and max depth of cuts
+        myPen.Dispose()
+        myBrush.Dispose()
         myBrush = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.BackwardDiagonal, g.ChartAreaColor, Color.Black)
         myPen = New Pen(myBrush)
         e.Graphics.DrawLine(myPen, world2screenX(OD.d_min), world2screenY(OD.f_max), world2screenX(OD.d_min), world2screenY(0))
         e.Graphics.DrawLine(myPen, world2screenX(OD.d_max), world2screenY(OD.f_min), world2screenX(OD.d_max), world2screenY(0))
+        myPen.Dispose()
         myBrush.Dispose()
     End Sub
     Private Sub SetAxisLocations(ByVal frm As FormLineGraph)

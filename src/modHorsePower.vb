@@ -66,9 +66,9 @@ Module modHorsePower
         Next
 
         'Tests for case where t = .3.  Otherwise, i will be "out of range" as programmed.
-        If Format(10 * t, "#") = "3" Then
-            ' Any t whose tenfold value rounds to 3 is forced into the last interval, rows 29 and
-            ' 30.
+        If row_index = 0 And Format(10 * t, "#") = "3" Then
+            ' A t that matched no row and whose tenfold value rounds to 3 takes the last interval,
+            ' rows 29 and 30.
             row_index = NumRows - 1
         End If
 

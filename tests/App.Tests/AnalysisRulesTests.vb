@@ -87,6 +87,7 @@ Public Class AnalysisRulesTests
     <InlineData(0.65!, 0.045!, 4, 4, 0.5!, 0.5!)>
     <InlineData(0.6!, 0.065!, 6, 4, 0.5!, 0!)>
     <InlineData(0.9!, 0.3!, 29, 6, 1.0!, 1.0!)>
+    <InlineData(0.6!, 0.265!, 26, 4, 0.5!, 0!)>
     Public Sub ComputeHorsePowerInterpolatesTheCuttingEnergyTable(sg As Single, t As Single, row As Integer, col As Integer, fracT As Single, fracSg As Single)
         StartSets()
         StopSets()

@@ -118,6 +118,28 @@ Public Class FilesTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CloseAsksToSaveWhenTheSavedFileIsGoneAndStaysOpenWhenTheSaveFails()
+        Dim gone As String = IO.Directory.CreateDirectory(IO.Path.Combine(Dir, "gone")).FullName
+        StartSets()
+        Try
+            NewAnalysis(frmMain.menuModifyBandSaw, Band)
+            Answer(IO.Path.Combine(gone, "saw.sets"))
+            frmMain.menuSaveAs.PerformClick()
+            IO.Directory.Delete(gone, True)
+            Enter({"txtKerf", "0.13"})
+            Answer("Yes", "No")
+            frmMain.menuClose.PerformClick()
+            Assert.True(frmMain.menuClose.Enabled)
+            frmMain.menuClose.PerformClick()
+            Assert.False(frmMain.menuClose.Enabled)
+            Assert.Equal(Enumerable.Repeat("Do you want to save the changes you made to saw.sets?", 2), Messages)
+        Finally
+            StopSets()
+            IO.File.Delete(IO.Path.Combine(Folder, "TSF-89w36g54###.txt"))
+        End Try
+    End Sub
+
     <Theory>
     <InlineData("Yes", True, False)>
     <InlineData("No", False, False)>

@@ -54,6 +54,28 @@ Public Class ObservationsTests
     End Sub
 
     <Fact>
+    Public Sub BandSawUnderACommaCultureKeepsTheFractions()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        StartSets()
+        Try
+            NewAnalysis(frmMain.menuModifyBandSaw, Band)
+            Assert.Equal("0.065", frmData.txtThickness.Text)
+            OpenObservations({"16.5", "10", "8"})
+            frmObservations.btnOk.PerformClick()
+            frmData.btnObservations.PerformClick()
+            frmObservations.btnOk.PerformClick()
+            Assert.Equal(16.5!, WP_length(1))
+            Calculate()
+            Assert.Matches("12\.1 +371\.429 +0\.065", frmResults.txtResults.Text)
+            Assert.Contains("   1            16.500        10.000      8.000      123.750", frmResults.txtResults.Text)
+        Finally
+            StopSets()
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OkDropsIncompleteRowsAndPacksTheRest()
         StartSets()
         Try

@@ -71,9 +71,15 @@ Public Class PrintTests
             frmMain.menuPrintPreview.PerformClick()
             Assert.True(previewed.DefaultPageSettings.Landscape)
 
-            Dim info As String = PrintedText(Sub() PrintReport("SETS", New ArrayList From {"landscape page"}, False), "pdfinfo {0}")
+            Dim info As String = PrintedText(Sub()
+                                                 Answer(New Action(Of Object)(Sub(dialog) Field(dialog, "accept_button").PerformClick()))
+                                                 frmMain.menuPrint.PerformClick()
+                                             End Sub, "pdfinfo {0}", "pdftotext -layout {0} -")
             Dim size As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(info, "Page size: +([\d.]+) x ([\d.]+)")
             Assert.True(CDbl(size.Groups(1).Value) > CDbl(size.Groups(2).Value), info)
+            ' The report is longer than a landscape page, so its end is on a second page.
+            Assert.Matches("Pages: +2", info)
+            Assert.Contains("*Ideally, minimum tooth bite is 10% greater than side clearance.", info)
 
             Answer("No")
             frmMain.menuExit.PerformClick()
