@@ -79,13 +79,13 @@ Namespace SETS
                 Dim message As String = "The VariDesign Deluxe software has not been installed on your computer." & vbCrLf
                 message &= "This software must be installed to perform the requested operation. " & vbCrLf
                 message &= "Do you want to install this software now?"
-                Dim cancel As Boolean
-                ' The install and launch go ahead only when cancel comes back True. False leaves
+                Dim install As Boolean
+                ' The install and launch go ahead only when install comes back True. False leaves
                 ' the handler at once.
-                CancelConfirmationMessageBox(message, SoftwareTitle, cancel)
+                CancelConfirmationMessageBox(message, SoftwareTitle, install)
 
                 ' messagebox results are imprecise for best TAB key control (it forces the following clunky code)
-                If Not cancel Then Exit Sub
+                If Not install Then Exit Sub
 
                 ' install vdd
                 Dim progname As String
@@ -239,34 +239,34 @@ L0:
         ''' FileClose must stay after it.
         ''' </summary>
         Private Sub Write2File_Results(ByVal ResultsFileName As String)
-            Dim int1 As Integer = FreeFile()
+            Dim hFile As Integer = FreeFile()
             Dim doutFormat As String = "#0.##0"
-            FileOpen(int1, ResultsFileName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+            FileOpen(hFile, ResultsFileName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
 
             With frmData
-                PrintLine(int1)
-                PrintLine(int1, UCase(" Saw Engineering and Troubleshooting Software (SETS)"))
-                PrintLine(int1, " -------------------------------------------------------------------")
-                PrintLine(int1)
-                PrintLine(int1)
-                PrintLine(int1, " Saw file name: " & CurrentInputFile)
-                PrintLine(int1)
-                PrintLine(int1, " Saw type ....................... " & ID.saw_type)
-                If strOption = "mod_circular" Then PrintLine(int1, " Number of teeth    ............. " & Format(ID.NumTeeth, "##"))
-                PrintLine(int1, " Gullet area (in^2) ............. " & Format(ID.a, "0.0#######"))
-                PrintLine(int1, " Pitch (in) ..................... " & Format(ID.p, "0.0##"))
-                PrintLine(int1, " Plate thickness (in) ........... " & Format(ID.thickness, "0.0#######"))
-                If strOption <> "mod_band" Then PrintLine(int1, " Saw diameter (in) .............. " & Format(ID.saw_diameter, "###.0######"))
-                PrintLine(int1, " Kerf ........................... " & Format(ID.k, "0.0#######"))
+                PrintLine(hFile)
+                PrintLine(hFile, UCase(" Saw Engineering and Troubleshooting Software (SETS)"))
+                PrintLine(hFile, " -------------------------------------------------------------------")
+                PrintLine(hFile)
+                PrintLine(hFile)
+                PrintLine(hFile, " Saw file name: " & CurrentInputFile)
+                PrintLine(hFile)
+                PrintLine(hFile, " Saw type ....................... " & ID.saw_type)
+                If strOption = "mod_circular" Then PrintLine(hFile, " Number of teeth    ............. " & Format(ID.NumTeeth, "##"))
+                PrintLine(hFile, " Gullet area (in^2) ............. " & Format(ID.a, "0.0#######"))
+                PrintLine(hFile, " Pitch (in) ..................... " & Format(ID.p, "0.0##"))
+                PrintLine(hFile, " Plate thickness (in) ........... " & Format(ID.thickness, "0.0#######"))
+                If strOption <> "mod_band" Then PrintLine(hFile, " Saw diameter (in) .............. " & Format(ID.saw_diameter, "###.0######"))
+                PrintLine(hFile, " Kerf ........................... " & Format(ID.k, "0.0#######"))
                 If strOption = "mod_band" Then
                     ' Band saws entered by RPM and wheel diameter have a surface speed of 0. Only
                     ' those saws list RPM and wheel diameter.
                     If ID.surface_speed = 0 Then
-                        PrintLine(int1, " RPM ............................ " & Format(ID.RPM, "####.#######"))
-                        PrintLine(int1, " Wheel diameter ................. " & Format(ID.wheel_diam, "####.#######"))
+                        PrintLine(hFile, " RPM ............................ " & Format(ID.RPM, "####.#######"))
+                        PrintLine(hFile, " Wheel diameter ................. " & Format(ID.wheel_diam, "####.#######"))
                     End If
                 ElseIf strOption = "mod_circular" Then
-                    PrintLine(int1, " RPM ............................ " & Format(ID.RPM, "####.#######"))
+                    PrintLine(hFile, " RPM ............................ " & Format(ID.RPM, "####.#######"))
                 End If
 
                 If frmData.radWoodSpecies.Checked Then
@@ -275,20 +275,20 @@ L0:
                     ' Each species item must contain "(". For "Red oak (0.59)" this prints "Red
                     ' oak  (sp. gr. = 0.59)". With no "(", InStr returns 0 and Mid receives length
                     ' -1, which throws.
-                    Dim int2 As Integer = InStr(strRaw, "(") ' insert "(sp. gr. = " in string
-                    Dim strModified As String = Mid(strRaw, 1, int2 - 1) & " (sp. gr. = " & Mid(strRaw, int2 + 1, Len(strRaw))
-                    PrintLine(int1, " Species ........................ " & strModified)
+                    Dim intParen As Integer = InStr(strRaw, "(") ' insert "(sp. gr. = " in string
+                    Dim strModified As String = Mid(strRaw, 1, intParen - 1) & " (sp. gr. = " & Mid(strRaw, intParen + 1, Len(strRaw))
+                    PrintLine(hFile, " Species ........................ " & strModified)
                 Else
-                    PrintLine(int1, " Wood species specific gravity .. " & Format(ID.sp_gr, "0.0###"))
+                    PrintLine(hFile, " Wood species specific gravity .. " & Format(ID.sp_gr, "0.0###"))
                 End If
 
-                PrintLine(int1)
+                PrintLine(hFile)
             End With
 
-            SaveResults(int1)
+            SaveResults(hFile)
 
 
-            FileClose(int1)
+            FileClose(hFile)
 
         End Sub
 
@@ -356,9 +356,9 @@ L0:
             If frmData.radWoodSpecies.Checked Then
                 Dim strRaw As String ' wood species pops up here after selection
                 strRaw = frmData.cmbWoodSpecies.Items(ID.SpeciesIndex).ToString
-                Dim int2 As Integer = InStr(strRaw, "(") ' insert "(sp. gr. = " in string
-                Dim strModified As String = Mid(strRaw, 1, int2 - 1) & " (sp. gr. = " & Mid(strRaw, int2 + 1, Len(strRaw))
-                AL.Add("Lumber species: ................... " & Mid(strRaw, 1, int2 - 1) & " (sp. gr. = " & Mid(strRaw, int2 + 1, Len(strRaw)))
+                Dim intParen As Integer = InStr(strRaw, "(") ' insert "(sp. gr. = " in string
+                Dim strModified As String = Mid(strRaw, 1, intParen - 1) & " (sp. gr. = " & Mid(strRaw, intParen + 1, Len(strRaw))
+                AL.Add("Lumber species: ................... " & Mid(strRaw, 1, intParen - 1) & " (sp. gr. = " & Mid(strRaw, intParen + 1, Len(strRaw)))
             Else
                 AL.Add("Wood species specific gravity: .... " & Format(ID.sp_gr, "0.0###"))
             End If
@@ -470,7 +470,7 @@ L0:
             Dim flagPitch As Boolean = frmData.txtPitch.Text <> Nothing
             ' These band checks compare against 0.18 and 7 instead of blank, so leaving those
             ' values unchanged counts as nothing entered.
-            Dim flagDiameter As Boolean = Val(frmData.txtThickness.Text) <> 0.18
+            Dim flagBandThickness As Boolean = Val(frmData.txtThickness.Text) <> 0.18
 
             Dim flagThickness As Boolean = frmData.txtThickness.Text <> Nothing
 
@@ -482,18 +482,17 @@ L0:
             Dim flagWheelDiameter As Boolean = frmData.txtWheelDiameter.Text <> Nothing
 
 
-            ' True here means at least one relevant field holds data.
-            Dim all_null_values_found As Boolean = False
+            Dim data_found As Boolean = False
 
 
             ' Any other strOption value returns False, so no save prompt appears.
             If strOption = "mod_band" Then
-                If flagGulletArea Or flagPitch Or flagDiameter Or flagGauge Or flagKerf Or flagSurface_Speed Or flagRPM Or flagWheelDiameter Then all_null_values_found = True
+                If flagGulletArea Or flagPitch Or flagBandThickness Or flagGauge Or flagKerf Or flagSurface_Speed Or flagRPM Or flagWheelDiameter Then data_found = True
 
             ElseIf strOption = "mod_circular" Then
-                If flagGulletArea Or flagPitch Or flagThickness Or flagSawDiameter Or flagKerf Or flagRPM Then all_null_values_found = True
+                If flagGulletArea Or flagPitch Or flagThickness Or flagSawDiameter Or flagKerf Or flagRPM Then data_found = True
             End If
-            Return all_null_values_found
+            Return data_found
 
         End Function
 

@@ -20,7 +20,7 @@ Public Class FormLineGraph
     ''' parent's height, less a 5-pixel gap. Me.Parent must be set before Load, or reading its Left
     ''' throws.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormLineGraph_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Top = frmData.Top + frmData.Height
         Me.Left = Me.Parent.Left
@@ -181,14 +181,14 @@ Public Class FormLineGraph
         g1.CurvePenWidth = 3
     End Sub
 
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub FormLineGraph_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
     End Sub
 
     ''' <summary>
     ''' Keeps RcDraw's width and height non-negative whichever way the mouse is dragged. For
     ''' example, with X = 100 and the release at 60, Width becomes 40 and X becomes 60.
     ''' </summary>
-    Private Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Private Sub FormLineGraph_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         If e.X < RcDraw.X Then
             RcDraw.Width = RcDraw.X - e.X
             RcDraw.X = e.X
@@ -204,7 +204,7 @@ Public Class FormLineGraph
         End If
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub FormLineGraph_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ' The whole chart is redrawn on every paint from Points_Array1 and OD.numpoints, so the
         ' graph follows the current data without being cached.
         DrawLineGraph(Me, e, Points_Array1, OD.numpoints, g1)

@@ -771,11 +771,9 @@ Public Class FormSawData
                 'pitch error
             ElseIf strOption = "mod_band" Then
                 Dim pitch_error As Boolean = Not IsPositiveNumber(txtPitch.Text)
-                ' Despite their names, these three are True when the entry is a valid positive
-                ' number.
-                Dim sp_surf_speed_error As Boolean = IsPositiveNumber(txtSurfaceSpeed.Text)
-                Dim RPM_error As Boolean = IsPositiveNumber(txtRPM.Text)
-                Dim saw_diam_error As Boolean = IsPositiveNumber(txtWheelDiameter.Text)
+                Dim valid_surface_speed As Boolean = IsPositiveNumber(txtSurfaceSpeed.Text)
+                Dim valid_RPM As Boolean = IsPositiveNumber(txtRPM.Text)
+                Dim valid_wheel_diam As Boolean = IsPositiveNumber(txtWheelDiameter.Text)
                 ' Comparing with Nothing is True only for empty text; text made only of spaces
                 ' does not count as blank.
                 Dim blank_surface_speed As Boolean = txtSurfaceSpeed.Text = Nothing
@@ -785,14 +783,14 @@ Public Class FormSawData
                 If pitch_error Then
                     errormessage = "Error: invalid saw pitch."
 
-                ElseIf sp_surf_speed_error And RPM_error And saw_diam_error Then
+                ElseIf valid_surface_speed And valid_RPM And valid_wheel_diam Then
                     errormessage = "Error: invalid saw speed data - enter either surface speed OR RPM/wheel diamater."
 
                 Else
 
                     'saw surface speed or saw speed (RPM and wheel diameter) error
-                    If Not ((sp_surf_speed_error And blank_RPM And blank_wheel_diam) _
-                    Or (blank_surface_speed And RPM_error And saw_diam_error)) Then
+                    If Not ((valid_surface_speed And blank_RPM And blank_wheel_diam) _
+                    Or (blank_surface_speed And valid_RPM And valid_wheel_diam)) Then
 
                         'one or more entries not entered, are of invalid type
                         errormessage = "Error: invalid saw speed data."
@@ -965,7 +963,7 @@ Public Class FormSawData
 
     End Sub
 
-    Private Sub RadioButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles radSpecificGravity.Click
+    Private Sub radSpecificGravity_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles radSpecificGravity.Click
 
         ' The radio buttons decide which of the two inputs can be edited. DataError and
         ' SetInputData read the one whose radio button is checked.
@@ -974,7 +972,7 @@ Public Class FormSawData
 
     End Sub
 
-    Private Sub RadioButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles radWoodSpecies.Click
+    Private Sub radWoodSpecies_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles radWoodSpecies.Click
 
         cmbWoodSpecies.Enabled = True
         txtSG.Enabled = False

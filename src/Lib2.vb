@@ -381,7 +381,7 @@ Module Lib2
 
         Dim str_num As String
         Dim inst_res As Integer
-        Dim str_left As String
+        Dim str_fraction As String
         Dim ch1 As Char
         Dim char_pos As Integer
         Dim lenResult As Integer
@@ -397,14 +397,13 @@ Module Lib2
                 ' "7.00".
                 num2str = Int(x).ToString & "." & zeros(post_num)
             Else
-                ' Despite the name, str_left holds the digits after the decimal point.
-                str_left = Mid(str_num, inst_res + 1, Len(str_num))
+                str_fraction = Mid(str_num, inst_res + 1, Len(str_num))
                 ' Too few digits are padded with zeros: num2str(2.5, 3) gives "2.500".
-                If Len(str_left) <= post_num Then
-                    num2str = Int(x).ToString & "." & str_left & zeros(post_num - Len(str_left))
+                If Len(str_fraction) <= post_num Then
+                    num2str = Int(x).ToString & "." & str_fraction & zeros(post_num - Len(str_fraction))
                 Else
-                    str_right = Mid(str_left, 1, post_num)
-                    ch1 = Mid(str_left, post_num + 1, 1)
+                    str_right = Mid(str_fraction, 1, post_num)
+                    ch1 = Mid(str_fraction, post_num + 1, 1)
                     If ch1 < "5" Then 'The pre-number is rounded down in size
                         num2str = Int(x).ToString & "." & str_right
                     ElseIf Not (Mid(str_right, post_num, 1) = "9") Then 'Simply increment the end number to round the pre-number up in size

@@ -165,7 +165,7 @@ L0:
         Dim XPos As Integer
         Dim XPos2 As Integer
 
-        Dim strNum1, strNum2 As String
+        Dim intOpen, intClose As Integer
 
         'Establishing a variable
         Dim Font As Font
@@ -174,7 +174,7 @@ L0:
         Dim Line As String
         Dim i As Integer
         Dim strWords As String
-        Dim strNumber As Single
+        Dim CommandNumber As Single
         Dim on1, on2 As Integer
 
         on1 = e.MarginBounds.Left
@@ -217,16 +217,14 @@ L0:
                 Exit For
             End If
             Line = AL1.Item(i).ToString
-            ' These hold InStr positions as text, and Option Strict Off converts them back for the
-            ' tests and arithmetic below.
-            strNum1 = InStr(Line, "(")
-            strNum2 = InStr(Line, ")")
-            If (strNum1 > 0) And (Mid(Line, 1, 3) = "cmd") Then
-                strWords = RTrim(Mid(Line, 1, strNum1 - 1))
+            intOpen = InStr(Line, "(")
+            intClose = InStr(Line, ")")
+            If (intOpen > 0) And (Mid(Line, 1, 3) = "cmd") Then
+                strWords = RTrim(Mid(Line, 1, intOpen - 1))
                 ' "cmd xpos(250)Total" gives 250 here and draws "Total" 250 units right of the
                 ' left margin. "cmd draw line(300)" draws a rule 300 units long. Spaces before "("
                 ' are trimmed.
-                strNumber = Val(Mid(Line, strNum1 + 1, (strNum2 - strNum1 - 1)))
+                CommandNumber = Val(Mid(Line, intOpen + 1, (intClose - intOpen - 1)))
             Else
                 strWords = "no command"
 
@@ -234,10 +232,10 @@ L0:
 
             Select Case strWords
                 Case "cmd draw line"
-                    Graphics.DrawLine(LinePen, on1, YPos, on1 + strNumber, YPos)
+                    Graphics.DrawLine(LinePen, on1, YPos, on1 + CommandNumber, YPos)
                 Case "cmd xpos"
-                    Line = Mid(Line, strNum2 + 1, Len(Line))
-                    Graphics.DrawString(Line, RecordFont, Brushes.Black, on1 + strNumber, YPos)
+                    Line = Mid(Line, intClose + 1, Len(Line))
+                    Graphics.DrawString(Line, RecordFont, Brushes.Black, on1 + CommandNumber, YPos)
                 Case "no command"
                     Graphics.DrawString(Line, RecordFont, Brushes.Black, on1, YPos)
             End Select

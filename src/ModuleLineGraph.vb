@@ -189,20 +189,20 @@ Module ModuleLineGraph
     ''' Points_Array3 receives the screen coordinates from Points_Array2, not the world values.
     ''' </summary>
     Private Sub DetermineAcceptableRange(ByVal Points_Array1() As PointF, ByVal Points_Array2() As PointF, ByRef Points_Array3() As PointF, ByVal num_points As Integer, ByRef num_points_in_range As Integer)
-        Dim p_wf_min_fpr As String, p_wc_min_fpr As String
-        Dim p_wf_max_fpr As String, p_wc_max_fpr As String
+        Dim f_min_text As String, f_max_text As String
+        Dim d_min_text As String, d_max_text As String
         Dim depth_test As Boolean, speed_test As Boolean
         Dim i As Integer
 
-        p_wf_min_fpr = num2str(OD.f_min, 1, 4, ChrW(0)) 'p_wf_min : lowest bound for speed
-        p_wc_min_fpr = num2str(OD.f_max, 1, 4, ChrW(0)) 'p_wc_min : highest bound for speed
-        p_wf_max_fpr = num2str(OD.d_min, 1, 4, ChrW(0)) 'p_wf_max : lowest bound for DOC
-        p_wc_max_fpr = num2str(OD.d_max, 1, 4, ChrW(0)) 'p_wc_max : highest bound for DOC
+        f_min_text = num2str(OD.f_min, 1, 4, ChrW(0)) 'lowest bound for speed
+        f_max_text = num2str(OD.f_max, 1, 4, ChrW(0)) 'highest bound for speed
+        d_min_text = num2str(OD.d_min, 1, 4, ChrW(0)) 'lowest bound for DOC
+        d_max_text = num2str(OD.d_max, 1, 4, ChrW(0)) 'highest bound for DOC
 
         num_points_in_range = 0
         For i = 0 To num_points - 1
-            speed_test = p_wf_min_fpr <= num2str(Points_Array1(i).Y, 1, 4, ChrW(0)) And num2str(Points_Array1(i).Y, 1, 4, ChrW(0)) <= p_wc_min_fpr
-            depth_test = p_wf_max_fpr <= num2str(Points_Array1(i).X, 1, 4, ChrW(0)) And num2str(Points_Array1(i).X, 1, 4, ChrW(0)) <= p_wc_max_fpr
+            speed_test = f_min_text <= num2str(Points_Array1(i).Y, 1, 4, ChrW(0)) And num2str(Points_Array1(i).Y, 1, 4, ChrW(0)) <= f_max_text
+            depth_test = d_min_text <= num2str(Points_Array1(i).X, 1, 4, ChrW(0)) And num2str(Points_Array1(i).X, 1, 4, ChrW(0)) <= d_max_text
             'If either the depth of the cut or the feedrate fits within our observed data model
             If speed_test = True Or depth_test = True Then
                 'Add the point to the array

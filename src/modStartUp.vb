@@ -189,7 +189,7 @@ OpenFileError1:
     'used to retrieve last settings
     Sub OpenFile(ByVal FileName As String)
         Dim hFile As Integer
-        Dim instr As String
+        Dim strLine As String
         Dim SpeciesName As String
         hFile = FreeFile()
         FileOpen(hFile, FileName, OpenMode.Input)
@@ -201,16 +201,16 @@ OpenFileError1:
             ' is after LaunchDataForm has run for the "saw type" block; that block comes first in
             ' files from Write2File_Input.
             With frmData
-                instr = LTrim(RTrim(LineInput(hFile)))
-                Select Case instr 'Case statement inputs
+                strLine = LTrim(RTrim(LineInput(hFile)))
+                Select Case strLine 'Case statement inputs
                     Case Is = "saw type"
-                        instr = LTrim(RTrim(LineInput(hFile)))
+                        strLine = LTrim(RTrim(LineInput(hFile)))
                         ' An unrecognised saw type leaves strOption and ID.saw_type at their
                         ' previous values, yet LaunchDataForm still runs.
-                        If (instr = "band saw") Then
+                        If (strLine = "band saw") Then
                             strOption = "mod_band"
                             ID.saw_type = "band"
-                        ElseIf (instr = "circular saw") Then
+                        ElseIf (strLine = "circular saw") Then
                             strOption = "mod_circular"
                             ID.saw_type = "circular"
                         End If
