@@ -92,7 +92,7 @@ Namespace SETS
                 progname = CurrentDirectory & "VariDesign Deluxe\VariDesign-Deluxe-1.305.9.exe"
                 ' Wait = True with timeout -1 blocks until the installer exits, so the Start below
                 ' sees the installed exe.
-                Dim intProcessID As Integer = Shell(progname, AppWinStyle.NormalFocus, True, -1)
+                Shell(progname, AppWinStyle.NormalFocus, True, -1)
             End If
 
 
@@ -144,11 +144,11 @@ L0:
 
         Private Sub menuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSave.Click
             ' The result is ignored here. Only the prompt path uses it.
-            Dim ds As DialogResult = save()
+            save()
         End Sub
 
         Private Sub menuSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSaveAs.Click
-            Dim ds As DialogResult = SaveAsDialog_Show()
+            SaveAsDialog_Show()
         End Sub
 
         Private Sub menuSaveResults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSaveResults.Click
@@ -358,7 +358,7 @@ L0:
                 strRaw = frmData.cmbWoodSpecies.Items(ID.SpeciesIndex).ToString
                 Dim intParen As Integer = InStr(strRaw, "(") ' insert "(sp. gr. = " in string
                 Dim strModified As String = Mid(strRaw, 1, intParen - 1) & " (sp. gr. = " & Mid(strRaw, intParen + 1, Len(strRaw))
-                AL.Add("Lumber species: ................... " & Mid(strRaw, 1, intParen - 1) & " (sp. gr. = " & Mid(strRaw, intParen + 1, Len(strRaw)))
+                AL.Add("Lumber species: ................... " & strModified)
             Else
                 AL.Add("Wood species specific gravity: .... " & Format(ID.sp_gr, "0.0###"))
             End If

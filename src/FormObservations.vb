@@ -13,7 +13,7 @@ Public Class FormObservations
     End Sub
 
     Dim strObs As String = "Feed Speed and Depth of Cut Observations"
-    Dim NumCols As Object = 4
+    Dim NumCols As Integer = 4
     Dim RowMax As Integer = 15
     Dim ColumnName(9) As String
     Dim ColumnType(9) As String

@@ -28,7 +28,7 @@ Public Class FormSawData
 
     Private Sub FormSawData_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim i, j, j_max As Integer
+        Dim i, j As Integer
 
 
         'add KeyPress event handlers for controls on the group boxes
@@ -260,7 +260,7 @@ Public Class FormSawData
 
     Private Sub SetControlProperties()
 
-        Dim ll, y, i, j As Integer
+        Dim ll, y As Integer
         Dim control_array(2) As Control
 
 
@@ -714,15 +714,12 @@ Public Class FormSawData
             If TypeOf (Me.Controls(i)) Is GroupBox Then
                 For j = 0 To Me.Controls(i).Controls.Count - 1
                     If TypeOf (Me.Controls(i).Controls(j)) Is TextBox Then
-                        t = New TextBox
                         t = Me.Controls(i).Controls(j)
                         t.Enabled = value
                     ElseIf TypeOf (Me.Controls(i).Controls(j)) Is NumericUpDown Then
-                        numU = New NumericUpDown
                         numU = Me.Controls(i).Controls(j)
                         numU.Enabled = value
                     ElseIf TypeOf (Me.Controls(i).Controls(j)) Is RadioButton Then
-                        radioB = New RadioButton
                         radioB = Me.Controls(i).Controls(j)
                         radioB.Enabled = value
                     End If
@@ -740,7 +737,6 @@ Public Class FormSawData
     ''' </summary>
     Public Function DataError() As Boolean
 
-        Dim error_condition As Boolean
         Dim nerrors As Integer = 0
         Dim errormessage As String = ""
 

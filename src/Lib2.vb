@@ -40,8 +40,6 @@ Module Lib2
     ''' CloseForm is always overwritten. Only Yes gives True, and any other result gives False.
     ''' </summary>
     Public Sub CancelConfirmationMessageBox(ByVal Message As String, ByVal Caption As String, ByRef CloseForm As Boolean)
-        Dim MsgBoxStyle As Integer = 4
-
         Dim result As DialogResult = MessageBox.Show(Message, Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If result = DialogResult.Yes Then
             CloseForm = True
@@ -54,11 +52,6 @@ Module Lib2
     ''' DeleteItems is always overwritten. Only Yes gives True.
     ''' </summary>
     Public Sub DeleteConfirmation_YesNo(ByVal Message As String, ByVal Caption As String, ByRef DeleteItems As Boolean)
-        Dim MsgBoxStyle As Integer = 4
-        'MsgBox style 	:	Buttons on msgbox	: 	Value
-        'Yes & No		:	 	2  		4
-        'Yes/No/Cancel	:	 	3		3
-
         Dim result As DialogResult = MessageBox.Show(Message, Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If result = DialogResult.Yes Then
             DeleteItems = True
@@ -72,11 +65,6 @@ Module Lib2
     ''' The raw DialogResult is passed back so the caller can tell Cancel apart from No.
     ''' </summary>
     Public Sub DeleteConfirmation_YesNoCancel(ByVal Message As String, ByVal Caption As String, ByRef Result As DialogResult)
-        Dim MsgBoxStyle As Integer = 3
-        'MsgBox style 	:	Buttons on msgbox	: 	Value
-        'Yes & No		:	 	2  		4
-        'Yes/No/Cancel	:	 	3		3
-
         Result = MessageBox.Show(Message, Caption, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
     End Sub
@@ -177,19 +165,13 @@ Module Lib2
     ''' </summary>
     Public Function cc(ByVal ac As Integer) As System.Drawing.Color
 
-        Dim col_temp1 As System.Drawing.Color
-        col_temp1 = System.Drawing.ColorTranslator.FromOle(ac)
-
-        Return col_temp1
+        Return System.Drawing.ColorTranslator.FromOle(ac)
     End Function
     ''' <summary>
     ''' Inverse of cc, and the alpha channel is dropped. ToOle(Color.Red) gives 255.
     ''' </summary>
     Public Function ToOle(ByVal MyColor As System.Drawing.Color) As Integer
-        Dim ol As Integer
-        ol = System.Drawing.ColorTranslator.ToOle(MyColor)
-
-        Return ol
+        Return System.Drawing.ColorTranslator.ToOle(MyColor)
     End Function
     ''' <summary>
     ''' The range test is on the packed OLE integer (blue * 65536 + green * 256 + red), not on
@@ -256,15 +238,7 @@ Module Lib2
     ''' </summary>
     Public Function PathWithoutFilename(ByVal FilenameWithPath As String) As String
 
-        Dim strTemp As String
-        Dim strResult As String
-
-        strTemp = FilenameWithPath
-        strTemp = Mid(FilenameWithPath, 1, Len(FilenameWithPath) - Len(FilenameWithoutPath(FilenameWithPath)) - 1)
-
-        strResult = strTemp
-
-        Return strResult
+        Return Mid(FilenameWithPath, 1, Len(FilenameWithPath) - Len(FilenameWithoutPath(FilenameWithPath)) - 1)
 
     End Function
     ''' <summary>
@@ -273,16 +247,13 @@ Module Lib2
     ''' </summary>
     Public Function FilenameWithoutPath(ByVal FilenameWithPath As String) As String
         Dim strTemp As String
-        Dim strResult As String
 
         strTemp = Replace(FilenameWithPath, IO.Path.DirectorySeparatorChar, "\")
         While InStr(strTemp, "\") > 0
             strTemp = Mid(strTemp, InStr(strTemp, "\") + 1, Len(strTemp))
         End While
 
-        strResult = strTemp
-
-        Return strResult
+        Return strTemp
     End Function
     ''' <summary>
     ''' The path is stripped first so dots in folder names are ignored. The first dot in the name is

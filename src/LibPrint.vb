@@ -156,14 +156,9 @@ L0:
     Public Sub PrintReportPage(ByVal sender As Object, _
   ByVal e As System.Drawing.Printing.PrintPageEventArgs)
 
-        Dim MaxItems As Integer = 55
-        Dim ItemsPrinted As Integer = 0
         Dim YPos As Integer = e.MarginBounds.Top
         Dim Graphics As Drawing.Graphics = e.Graphics
         Dim LinePen As New Pen(Drawing.Color.Black)
-        Dim LineHeight As Integer
-        Dim XPos As Integer
-        Dim XPos2 As Integer
 
         Dim intOpen, intClose As Integer
 
@@ -175,10 +170,9 @@ L0:
         Dim i As Integer
         Dim strWords As String
         Dim CommandNumber As Single
-        Dim on1, on2 As Integer
+        Dim on1 As Integer
 
         on1 = e.MarginBounds.Left
-        on2 = on1 + 100
 
         ' Mono's printer surface turns lines from hundredths of an inch into points but takes text
         ' positions as points and sizes fonts at 96 dpi. Drawing in points scaled by 0.72 puts text
@@ -264,15 +258,13 @@ L0:
 
         Dim LinePen As New Pen(Drawing.Color.Black)
 
-        Dim LineHeight As Integer
-
 
         'Establishing a variable
         Dim Font As Font
         Dim myFontHeight As Integer
         Dim Line As String
         Dim strFieldName As String
-        Dim FieldLen, i, j, XPos, XPos2 As Integer
+        Dim i, j, XPos2 As Integer
         Dim on1, on2 As Integer
 
         on1 = e.MarginBounds.Left

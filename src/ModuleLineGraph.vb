@@ -112,7 +112,7 @@ Module ModuleLineGraph
     ''' Fills a brown rectangle whose corners are given in world units.
     ''' </summary>
     Private Sub DrawShadedRegion(ByVal e As System.Windows.Forms.PaintEventArgs, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single)
-        Dim num_regions As Integer, i As Integer
+        Dim num_regions As Integer
         Dim myRect As Rectangle
         Dim myBrush As System.Drawing.SolidBrush
         myRect.X = world2screenX(x1)
@@ -131,10 +131,9 @@ Module ModuleLineGraph
     Private Sub PlotObservations(ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim x(15) As Single, sq_x1 As Single, sq_x2 As Single, _
             y(15) As Single, sq_y1 As Single, sq_y2 As Single
-        Dim i As Integer, j As Integer, square_side As Integer, _
+        Dim i As Integer, square_side As Integer, _
             myBrush As System.Drawing.SolidBrush, _
-            myColor1 As System.Drawing.Color, myRect As Rectangle, _
-            myColor2 As System.Drawing.Color
+            myColor1 As System.Drawing.Color, myRect As Rectangle
 
         'plots observations, each clamped to the axis maxima; DOC and FS keep their values
         For i = 1 To NumObs
@@ -178,9 +177,8 @@ Module ModuleLineGraph
         'Draw the plot curve.
         'The Points_Array parameter holds the spatial coordinates of the
         'curve to be drawn
-        Dim mypoints() As PointF = Points_Array
         ' The tension of 0.05 keeps the spline close to straight segments between the points.
-        e.Graphics.DrawCurve(New Pen(CurveColor, CurvePenWidth), mypoints, 0, (num_points - 1), 0.05)
+        e.Graphics.DrawCurve(New Pen(CurveColor, CurvePenWidth), Points_Array, 0, (num_points - 1), 0.05)
 
     End Sub
     ''' <summary>

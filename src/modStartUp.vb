@@ -103,7 +103,6 @@ Module modStartUp
         ReadCuttingEnergyFile()
 
         'displays MainMenu
-        Dim dirStartUp As Object = Application.StartupPath
         frmMain.ShowDialog()
     End Sub
 
