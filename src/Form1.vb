@@ -392,7 +392,7 @@ L0:
                 Dim SP10 As String = "          "
                 ' Result arrays are 1-based and hold OD.numpoints rows.
                 For i = 1 To OD.numpoints
-                    AL.Add(num2str(OD.depth_cut(i), 1, 2, ChrW(0)) & SP10 & num2str(OD.f_g(i), 3, 4, ChrW(0)) & SP10 & num2str(OD.tooth_bite(i), 3, 1, ChrW(0)) & SP10 & OD.comment(i))
+                    AL.Add(num2str(OD.depth_cut(i), 1, 2, ControlChars.NullChar) & SP10 & num2str(OD.f_g(i), 3, 4, ControlChars.NullChar) & SP10 & num2str(OD.tooth_bite(i), 3, 1, ControlChars.NullChar) & SP10 & OD.comment(i))
                 Next i
                 AL.Add("cmd draw line(482)")
 
@@ -422,7 +422,7 @@ L0:
             AL.Add(" No.            Piece (ft)    Cut (in)    Seconds    (ft/min)  ")
             AL.Add("cmd draw line(482)")
             For i = 1 To NumObs
-                AL.Add(num2str(i, 0, 4, ChrW(0)) & num2str(WP_length(i), 3, 14, ChrW(0)) & num2str(DOC(i), 3, 10, ChrW(0)) & num2str(seconds(i), 3, 7, ChrW(0)) & num2str(FS(i), 3, 9, ChrW(0)))
+                AL.Add(num2str(i, 0, 4, ControlChars.NullChar) & num2str(WP_length(i), 3, 14, ControlChars.NullChar) & num2str(DOC(i), 3, 10, ControlChars.NullChar) & num2str(seconds(i), 3, 7, ControlChars.NullChar) & num2str(FS(i), 3, 9, ControlChars.NullChar))
             Next i
         End Sub
 

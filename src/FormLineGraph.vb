@@ -261,9 +261,9 @@ Public Class FormLineGraph
     End Sub
 
     Private Sub FormLineGraph_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' Chr(13) is the Enter key. Stepping down from 1 reaches 0, which draws in black and holds
-        ' at 0; further presses stay there instead of wrapping to 25.
-        If get_color_scheme And e.KeyChar = Chr(13) Then
+        ' ControlChars.Cr is the Enter key. Stepping down from 1 reaches 0, which draws in black
+        ' and holds at 0; further presses stay there instead of wrapping to 25.
+        If get_color_scheme And e.KeyChar = ControlChars.Cr Then
             color_scheme -= 1
             InitializeGraphProperties()
             Me.Invalidate()

@@ -14,7 +14,7 @@ Public Class FormObservations
 
     Dim strObs As String = "Feed Speed and Depth of Cut Observations"
     Dim NumCols As Integer = 4
-    Dim RowMax As Integer = 15
+    Dim RowMax As Integer = MaxNumObs
     Dim ColumnName(9) As String
     Dim ColumnType(9) As String
     Dim DT As New DataTable
@@ -73,7 +73,7 @@ Public Class FormObservations
         grdOb.Height = 18.5 * grdOb.PreferredRowHeight
         grdOb.Top = 0.05 * Me.Height
 
-        SetupDataGrid(DT, grdOb, False, True, True, False, RowMax, 4, ColumnName, ColumnType, MyItemList)
+        SetupDataGrid(DT, grdOb, False, True, True, False, RowMax, NumCols, ColumnName, ColumnType, MyItemList)
         grdOb.CaptionText = strObs
 
         Dim cntrls(4) As Control

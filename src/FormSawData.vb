@@ -108,7 +108,7 @@ Public Class FormSawData
         ' pitch, thickness, gauge, kerf (through NumericUpDown_KeyPress), surface speed, RPM,
         ' wheel diameter, species. Circular order is number of teeth, gullet area, thickness, saw
         ' diameter, kerf, RPM, species.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             With CType(sender, TextBox)
                 Select Case .Name
                     Case "txtNumTeeth" : txtGulletArea.Focus()
@@ -150,7 +150,7 @@ Public Class FormSawData
     Private Sub NumericUpDown_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         'go to saw kerf textbox with the press of the Enter key
-        If e.KeyChar = Chr(13) Then txtKerf.Focus()
+        If e.KeyChar = ControlChars.Cr Then txtKerf.Focus()
 
     End Sub
 
@@ -166,14 +166,14 @@ Public Class FormSawData
     Private Sub RadioButton_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         'go to wood species combo box with the press of the Enter key
-        If e.KeyChar = Chr(13) Then cmbWoodSpecies.Focus()
+        If e.KeyChar = ControlChars.Cr Then cmbWoodSpecies.Focus()
 
     End Sub
 
     Private Sub ComboBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         'go to Calculate button with the press of the Enter key
-        If e.KeyChar = Chr(13) Then btnCalculate.Focus()
+        If e.KeyChar = ControlChars.Cr Then btnCalculate.Focus()
 
     End Sub
 

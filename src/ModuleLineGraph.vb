@@ -192,15 +192,15 @@ Module ModuleLineGraph
         Dim depth_test As Boolean, speed_test As Boolean
         Dim i As Integer
 
-        f_min_text = num2str(OD.f_min, 1, 4, ChrW(0)) 'lowest bound for speed
-        f_max_text = num2str(OD.f_max, 1, 4, ChrW(0)) 'highest bound for speed
-        d_min_text = num2str(OD.d_min, 1, 4, ChrW(0)) 'lowest bound for DOC
-        d_max_text = num2str(OD.d_max, 1, 4, ChrW(0)) 'highest bound for DOC
+        f_min_text = num2str(OD.f_min, 1, 4, ControlChars.NullChar) 'lowest bound for speed
+        f_max_text = num2str(OD.f_max, 1, 4, ControlChars.NullChar) 'highest bound for speed
+        d_min_text = num2str(OD.d_min, 1, 4, ControlChars.NullChar) 'lowest bound for DOC
+        d_max_text = num2str(OD.d_max, 1, 4, ControlChars.NullChar) 'highest bound for DOC
 
         num_points_in_range = 0
         For i = 0 To num_points - 1
-            speed_test = f_min_text <= num2str(Points_Array1(i).Y, 1, 4, ChrW(0)) And num2str(Points_Array1(i).Y, 1, 4, ChrW(0)) <= f_max_text
-            depth_test = d_min_text <= num2str(Points_Array1(i).X, 1, 4, ChrW(0)) And num2str(Points_Array1(i).X, 1, 4, ChrW(0)) <= d_max_text
+            speed_test = f_min_text <= num2str(Points_Array1(i).Y, 1, 4, ControlChars.NullChar) And num2str(Points_Array1(i).Y, 1, 4, ControlChars.NullChar) <= f_max_text
+            depth_test = d_min_text <= num2str(Points_Array1(i).X, 1, 4, ControlChars.NullChar) And num2str(Points_Array1(i).X, 1, 4, ControlChars.NullChar) <= d_max_text
             'If either the depth of the cut or the feedrate fits within our observed data model
             If speed_test = True Or depth_test = True Then
                 'Add the point to the array
@@ -348,7 +348,7 @@ Module ModuleLineGraph
 
         For i = g.TickMarkLabelIncrementX To x_max Step g.TickMarkLabelIncrementX
             'Create Horizontal Lables
-            value_as_string = num2str(i, 0, 0, ChrW(0))
+            value_as_string = num2str(i, 0, 0, ControlChars.NullChar)
             ' Each value is a new Label control. Its Width is read only after AddNewLabel has
             ' given it text.
             AxisLabelX = New Label
@@ -361,7 +361,7 @@ Module ModuleLineGraph
 
         For j = g.TickMarkIncrementY To y_max Step g.TickMarkIncrementY
             'Create Vertical Lables
-            value_as_string = num2str(j, 0, 0, ChrW(0))
+            value_as_string = num2str(j, 0, 0, ControlChars.NullChar)
             AxisLabelY = New Label
             AddNewLabel(frm, AxisLabelY, 0, 0, value_as_string)
             ' Sets a 4-pixel gap to the left of the y axis. AxisLabelY is left holding the last
@@ -415,7 +415,7 @@ Module ModuleLineGraph
         yy_user = frm.PointToClient(Control.MousePosition).Y
         'Verify current mouse location is within the Chart Area
         If (xx_user >= x1) And (xx_user <= x2) And (yy_user >= y2) And (yy_user <= y1) Then
-            frm.lblXY_values.Text = "(x, y) = (" & num2str(screen2worldX(xx_user), 2, 0, ChrW(0)) & ", " & num2str(screen2worldY(yy_user), 2, 0, ChrW(0)) & ")"
+            frm.lblXY_values.Text = "(x, y) = (" & num2str(screen2worldX(xx_user), 2, 0, ControlChars.NullChar) & ", " & num2str(screen2worldY(yy_user), 2, 0, ControlChars.NullChar) & ")"
         Else
             frm.lblXY_values.Text = ""
         End If
